@@ -114,7 +114,7 @@ Partial Class TetrisForm
         Me.tsmiShowPreview.Checked = True
         Me.tsmiShowPreview.CheckState = System.Windows.Forms.CheckState.Checked
         Me.tsmiShowPreview.Name = "tsmiShowPreview"
-        Me.tsmiShowPreview.ShortcutKeyDisplayString = "P"
+        Me.tsmiShowPreview.ShortcutKeyDisplayString = "S"
         Me.tsmiShowPreview.Size = New System.Drawing.Size(167, 22)
         Me.tsmiShowPreview.Text = "Show Preview"
         '

@@ -51,7 +51,8 @@ Public Class TetrisForm
             IO.File.Exists(GlobalVariables.Settings.pTetrisGameOverPath) And _
             IO.File.Exists(GlobalVariables.Settings.pBoomPath) And _
             IO.File.Exists(GlobalVariables.Settings.pShiftPath) And _
-            IO.File.Exists(GlobalVariables.Settings.pTetrisHighScoresPath) Then
+            IO.File.Exists(GlobalVariables.Settings.pTetrisHighScoresPath) And _
+            IO.File.Exists(GlobalVariables.Settings.pLineClearPath) Then
 
             TetrisTheme = New GameSound(SoundDevice, GlobalVariables.Settings.pTetrisThemePath, 0.9)
             TetrisEndGame = New GameSound(SoundDevice, GlobalVariables.Settings.pTetrisGameOverPath, 0.9)

@@ -9,8 +9,8 @@ Public Class BoardTests
         Next
     End Sub
 
+    ' One row scoring 10 is the landing test's case in GameTests.
     <Theory>
-    <InlineData(1, 10)>
     <InlineData(2, 25)>
     <InlineData(3, 40)>
     <InlineData(4, 60)>

@@ -17,26 +17,22 @@ Public Class GameTests
 
     <Fact>
     Public Sub NewGameResetsTheCountersAndLetsPiecesFallWhileTheThemeLoops()
-        Dim Output As New IO.StringWriter
-        Dim StandardError As IO.TextWriter = Console.Error
-        Console.SetError(Output)
-        Try
-            Using Game As TetrisForm = LoadGame()
-                SetField(Game, "Score", 99)
-                Press(Game, Keys.N)
-                Assert.Equal("0", Game.lblScoreDisplay.Text)
-                Assert.Equal("Running", Game.lblStatusDisplay.Text)
-                Assert.True(WaitFor(Function() Field(Game, "MyShape") IsNot Nothing, 3000))
-                Dim Piece As Shape = CType(Field(Game, "MyShape"), Shape)
-                Dim StartRow As Integer = Piece.Block4.Y
-                Assert.True(WaitFor(Function() Piece.Block4.Y > StartRow, 3000))
-                Game.Close()
-                Assert.True(WaitFor(Function() Not CType(Field(Game, "GameThread"), Threading.Thread).IsAlive, 3000))
-            End Using
-        Finally
-            Console.SetError(StandardError)
-        End Try
-        Assert.Contains("Theme.wav, looping", Output.ToString())
+        Dim Output As String = CaptureError(
+            Sub()
+                Using Game As TetrisForm = LoadGame()
+                    SetField(Game, "Score", 99)
+                    Press(Game, Keys.N)
+                    Assert.Equal("0", Game.lblScoreDisplay.Text)
+                    Assert.Equal("Running", Game.lblStatusDisplay.Text)
+                    Assert.True(WaitFor(Function() Field(Game, "MyShape") IsNot Nothing, 3000))
+                    Dim Piece As Shape = CType(Field(Game, "MyShape"), Shape)
+                    Dim StartRow As Integer = Piece.Block4.Y
+                    Assert.True(WaitFor(Function() Piece.Block4.Y > StartRow, 3000))
+                    Game.Close()
+                    Assert.True(WaitFor(Function() Not CType(Field(Game, "GameThread"), Threading.Thread).IsAlive, 3000))
+                End Using
+            End Sub)
+        Assert.Contains("Theme.wav, looping", Output)
     End Sub
 
     <Fact>
@@ -131,26 +127,18 @@ Public Class GameTests
     <Fact>
     Public Sub APieceLockedAboveTheBoardEndsTheGame()
         ' A full table of higher scores keeps the new-high-score window from opening.
-        Dim Table As New List(Of String)
-        For Entry As Integer = 1 To 15
-            Table.AddRange({"Player" & Entry, CStr(200 - Entry)})
-        Next
-        Dim Output As New IO.StringWriter
-        Dim StandardError As IO.TextWriter = Console.Error
-        Console.SetError(Output)
-        Try
-            Using Game As TetrisForm = LoadGame(Table.ToArray())
-                SetField(Game, "MyShape", MakeShape(1))
-                Run(Game, "ConvertShapeToBlocks")
-                Assert.True(Game.lblGameOver.Visible)
-                Assert.Equal("Stopped", Game.lblStatusDisplay.Text)
-                Assert.Null(Field(Game, "MyShape"))
-                Assert.Null(CType(Field(Game, "FrozenBlocks"), Block(,))(4, 0))
-            End Using
-        Finally
-            Console.SetError(StandardError)
-        End Try
-        Assert.Contains("GameOver.wav, once", Output.ToString())
+        Dim Output As String = CaptureError(
+            Sub()
+                Using Game As TetrisForm = LoadGame(FullTable())
+                    SetField(Game, "MyShape", MakeShape(1))
+                    Run(Game, "ConvertShapeToBlocks")
+                    Assert.True(Game.lblGameOver.Visible)
+                    Assert.Equal("Stopped", Game.lblStatusDisplay.Text)
+                    Assert.Null(Field(Game, "MyShape"))
+                    Assert.Null(CType(Field(Game, "FrozenBlocks"), Block(,))(4, 0))
+                End Using
+            End Sub)
+        Assert.Contains("GameOver.wav, once", Output)
     End Sub
 
     <Fact>

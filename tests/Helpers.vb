@@ -37,6 +37,28 @@ Module Helpers
         GlobalVariables.AppPath = Folder
     End Sub
 
+    ''' <summary>A full table of fifteen entries, Player1 with 199 down to Player15 with 185.</summary>
+    Public Function FullTable() As String()
+        Dim Table As New List(Of String)
+        For Entry As Integer = 1 To 15
+            Table.AddRange({"Player" & Entry, CStr(200 - Entry)})
+        Next
+        Return Table.ToArray()
+    End Function
+
+    ''' <summary>What the action writes to standard error, where the sound stand-in reports.</summary>
+    Public Function CaptureError(ByVal Action As Action) As String
+        Dim Output As New IO.StringWriter
+        Dim StandardError As IO.TextWriter = Console.Error
+        Console.SetError(Output)
+        Try
+            Action()
+        Finally
+            Console.SetError(StandardError)
+        End Try
+        Return Output.ToString()
+    End Function
+
     ''' <summary>Opens the main window as the program does, with default settings.</summary>
     Public Function LoadGame(ByVal ParamArray HighScores() As String) As TetrisForm
         UseFolder(HighScores)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Entering a new high score (NewHighScore) and seeing the table (HighScores).
+''' Entering a new high score (NewHighScore). GameTests sees the table through the H key.
 ''' </summary>
 Public Class HighScoreTests
 
@@ -27,11 +27,7 @@ Public Class HighScoreTests
 
     <Fact>
     Public Sub TheTableKeepsAtMostFifteenEntries()
-        Dim Table As New List(Of String)
-        For Entry As Integer = 1 To 15
-            Table.AddRange({"Player" & Entry, CStr(200 - Entry)})
-        Next
-        UseFolder(Table.ToArray())
+        UseFolder(FullTable())
         Dim Written() As String = Enter(500, "Cid")
         Assert.Equal(30, Written.Length)
         Assert.Equal("Cid", Written(0))
@@ -45,15 +41,6 @@ Public Class HighScoreTests
             Entry.txtHighScoreName.Text = "Fifteen letters"
             Entry.txtHighScoreName.Text = "Sixteen letters!"
             Assert.Equal("Fifteen letters", Entry.txtHighScoreName.Text)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub TheTableListsTheFileInOrder()
-        UseFolder("Ann", "50", "Bob", "30", "Cid", "10")
-        Using Table As New HighScores
-            Table.Show()
-            Assert.Equal({"Ann 50", "Bob 30", "Cid 10"}, Table.lvHighScores.Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text & " " & Item.SubItems(1).Text).ToArray())
         End Using
     End Sub
 

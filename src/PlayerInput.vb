@@ -21,21 +21,25 @@ Public Class PlayerInput
         If TextBox_Left.Text.Contains("Press") Then
             TextBox_Left.Text = "Button " & PreviousButton
         End If
+        TheTextBox_Clicked = TextBox_Clicked.None
     End Sub
     Private Sub TextBox_Right_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Right.LostFocus
         If TextBox_Right.Text.Contains("Press") Then
             TextBox_Right.Text = "Button " & PreviousButton
         End If
+        TheTextBox_Clicked = TextBox_Clicked.None
     End Sub
     Private Sub TextBox_Down_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Down.LostFocus
         If TextBox_Down.Text.Contains("Press") Then
             TextBox_Down.Text = "Button " & PreviousButton
         End If
+        TheTextBox_Clicked = TextBox_Clicked.None
     End Sub
     Private Sub TextBox_ShapeTurn_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_ShapeTurn.LostFocus
         If TextBox_ShapeTurn.Text.Contains("Press") Then
             TextBox_ShapeTurn.Text = "Button " & PreviousButton
         End If
+        TheTextBox_Clicked = TextBox_Clicked.None
     End Sub
 
     Private Sub TextBox_Left_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox_Left.MouseClick
@@ -71,7 +75,7 @@ Public Class PlayerInput
 
     ''' <summary>
     ''' One handler serves all four boxes and writes to the box last clicked, not the sender. The
-    ''' state is never reset, so later keys keep overwriting that box.
+    ''' state is cleared when that box loses focus, so a key pressed in another box changes nothing.
     ''' </summary>
     Private Sub TextBox_Left_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Down.KeyDown, TextBox_Right.KeyDown, TextBox_ShapeTurn.KeyDown, TextBox_Left.KeyDown
         Select Case TheTextBox_Clicked

@@ -14,9 +14,13 @@ Public Class PlayerInputTests
                 Dialog.Show()
                 Click(Dialog, "Left")
                 Run(Dialog, "TextBox_Left_KeyDown", Dialog.TextBox_Left, New KeyEventArgs(Keys.A))
+                ' Then focus moves to the Right box; a key there without a click changes nothing.
+                Run(Dialog, "TextBox_Left_LostFocus", Dialog.TextBox_Left, EventArgs.Empty)
+                Run(Dialog, "TextBox_Left_KeyDown", Dialog.TextBox_Right, New KeyEventArgs(Keys.B))
                 Run(Dialog, "cmdSaveInput_Click", Dialog.cmdSaveInput, EventArgs.Empty)
             End Using
             Assert.Equal(Keys.A, CType(GlobalVariables.Settings.pLeft, Keys))
+            Assert.Equal(Keys.Right, CType(GlobalVariables.Settings.pRight, Keys))
             Assert.Equal(Keys.A, CType(New Global.Tetris.My.MySettings().Left, Keys))
             Dim Piece As Shape = MakeShape(1)
             SetField(Game, "MyShape", Piece)

@@ -233,12 +233,10 @@ Public Class Shape
         If Block1.X = 0 Or Block2.X = 0 Or Block3.X = 0 Or Block4.X = 0 Then
             Exit Sub
         End If
-        ' Frozen blocks are looked up only while every block is on the board, since a negative row
-        ' would be outside FrozenBlocks.
-        If Block1.Y >= 0 And Block2.Y >= 0 And Block3.Y >= 0 And Block4.Y >= 0 Then
-            If FrozenBlocks(Block1.X - 1, Block1.Y) IsNot Nothing Or FrozenBlocks(Block2.X - 1, Block2.Y) IsNot Nothing Or FrozenBlocks(Block3.X - 1, Block3.Y) IsNot Nothing Or FrozenBlocks(Block4.X - 1, Block4.Y) IsNot Nothing Then
-                Exit Sub
-            End If
+        ' A block's neighbour is looked up only while that block is on the board, since a negative
+        ' row would be outside FrozenBlocks.
+        If (Block1.Y >= 0 AndAlso FrozenBlocks(Block1.X - 1, Block1.Y) IsNot Nothing) Or (Block2.Y >= 0 AndAlso FrozenBlocks(Block2.X - 1, Block2.Y) IsNot Nothing) Or (Block3.Y >= 0 AndAlso FrozenBlocks(Block3.X - 1, Block3.Y) IsNot Nothing) Or (Block4.Y >= 0 AndAlso FrozenBlocks(Block4.X - 1, Block4.Y) IsNot Nothing) Then
+            Exit Sub
         End If
         ' Stopping first also rewinds to the start, so each move restarts the effect instead of
         ' carrying on from where it had reached.
@@ -255,10 +253,8 @@ Public Class Shape
             Exit Sub
         End If
 
-        If Block1.Y >= 0 And Block2.Y >= 0 And Block3.Y >= 0 And Block4.Y >= 0 Then
-            If FrozenBlocks(Block1.X + 1, Block1.Y) IsNot Nothing Or FrozenBlocks(Block2.X + 1, Block2.Y) IsNot Nothing Or FrozenBlocks(Block3.X + 1, Block3.Y) IsNot Nothing Or FrozenBlocks(Block4.X + 1, Block4.Y) IsNot Nothing Then
-                Exit Sub
-            End If
+        If (Block1.Y >= 0 AndAlso FrozenBlocks(Block1.X + 1, Block1.Y) IsNot Nothing) Or (Block2.Y >= 0 AndAlso FrozenBlocks(Block2.X + 1, Block2.Y) IsNot Nothing) Or (Block3.Y >= 0 AndAlso FrozenBlocks(Block3.X + 1, Block3.Y) IsNot Nothing) Or (Block4.Y >= 0 AndAlso FrozenBlocks(Block4.X + 1, Block4.Y) IsNot Nothing) Then
+            Exit Sub
         End If
         BlockShift.StopSound()
         BlockShift.Play(False)

@@ -30,6 +30,15 @@ Public Class ShapeTests
         Piece.MoveLeft(Frozen, Shift)
         Piece.MoveRight(Frozen, Shift)
         Assert.Equal("4,0 3,1 4,1 5,1", Cells(Piece))
+
+        ' A block still above the board does not let the others slide into frozen blocks.
+        Piece = MakeShape(1)
+        Frozen(2, 0) = New Block(2, 0, 1)
+        Frozen(6, 0) = New Block(6, 0, 1)
+        Piece.MoveLeft(Frozen, Shift)
+        Assert.Equal("4,-1 3,0 4,0 5,0", Cells(Piece))
+        Piece.MoveRight(Frozen, Shift)
+        Assert.Equal("4,-1 3,0 4,0 5,0", Cells(Piece))
     End Sub
 
     <Fact>

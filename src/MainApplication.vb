@@ -127,9 +127,10 @@ Public Class Shape
     Public BlockCollection(3) As Block
     Public FocalBlock As Block
     Private ShapeNumber As Integer = 0
+    ' One generator for every shape, so pieces made in quick succession do not share a time seed.
+    Private Shared rand As New Random
 
     Public Sub New()
-        Dim rand As New Random
         ' Next(7) yields 0 to 6, which selects both the colour in Block and the layout below.
         ShapeNumber = rand.Next(7)
         Block1 = New Block(0, 0, ShapeNumber)

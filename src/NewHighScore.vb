@@ -65,7 +65,7 @@ Public Class NewHighScore
                     NewHighScoreEntered = True
                 End If
                 'Copy the original information in
-                If NewFile.Count <> 30 Then 'Ensure there are only 15 entries
+                If NewFile.Count < 30 Then 'Ensure there are only 15 entries
                     NewFile.Add(FileData(i))
                     NewFile.Add(FileData(i + 1))
                 End If

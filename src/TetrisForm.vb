@@ -34,6 +34,9 @@ Public Class TetrisForm
 
     Dim StopPause As Boolean = False
 
+    ' Held while the game thread or a key moves, locks or replaces MyShape.
+    Dim ShapeLock As New Object
+
 #End Region
 
 #Region " Form Events "
@@ -90,27 +93,33 @@ Public Class TetrisForm
     'Catches key down events
     Private Sub TetrisForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
-        ' Movement keys are ignored while paused or before the first shape exists. The keys below
-        ' work in any state.
-        If Not Paused AndAlso Not MyShape Is Nothing Then
-            If e.KeyCode = GlobalVariables.Settings.pLeft Then
-                MyShape.MoveLeft(FrozenBlocks, BlockShift)
+        ' Movement keys are ignored while paused or before the first shape exists. A key waits at
+        ' most a tenth of a second for the game thread to let go of the shape (it keeps it while a
+        ' cleared row blinks), so this thread is never stuck while the game thread waits on it.
+        ' The keys below work in any state.
+        If Not Paused AndAlso Not MyShape Is Nothing AndAlso Threading.Monitor.TryEnter(ShapeLock, 100) Then
+            Try
+                If e.KeyCode = GlobalVariables.Settings.pLeft Then
+                    MyShape.MoveLeft(FrozenBlocks, BlockShift)
 
-            ElseIf e.KeyCode = GlobalVariables.Settings.pRight Then
-                MyShape.MoveRight(FrozenBlocks, BlockShift)
+                ElseIf e.KeyCode = GlobalVariables.Settings.pRight Then
+                    MyShape.MoveRight(FrozenBlocks, BlockShift)
 
-            ElseIf e.KeyCode = GlobalVariables.Settings.pShift Then
-                MyShape.Rotate(FrozenBlocks, BlockShift)
+                ElseIf e.KeyCode = GlobalVariables.Settings.pShift Then
+                    MyShape.Rotate(FrozenBlocks, BlockShift)
 
-            ElseIf e.KeyCode = GlobalVariables.Settings.pDown Then
-                ' CantMoveDown returns True when there is no shape, which also ends this loop.
-                While Not CantMoveDown()
-                    MyShape.MoveDown()
-                End While
-                ' Cuts short the game thread's current wait, so the dropped shape locks on the
-                ' next pass instead of after a full tick.
-                StopPause = True
-            End If
+                ElseIf e.KeyCode = GlobalVariables.Settings.pDown Then
+                    ' CantMoveDown returns True when there is no shape, which also ends this loop.
+                    While Not CantMoveDown()
+                        MyShape.MoveDown()
+                    End While
+                    ' Cuts short the game thread's current wait, so the dropped shape locks on the
+                    ' next pass instead of after a full tick.
+                    StopPause = True
+                End If
+            Finally
+                Threading.Monitor.Exit(ShapeLock)
+            End Try
         End If
 
         'New Game
@@ -323,28 +332,30 @@ Public Class TetrisForm
 
         Do
             If Not Paused Then
-                'Move shape
-                If Not MyShape Is Nothing Then
-                    ' On landing, the preview shape becomes the current shape and a new preview is
-                    ' made.
-                    If CantMoveDown() Then
-                        ConvertShapeToBlocks()
-                        EliminateRows()
-                        MyShape = DisplayShape
+                SyncLock ShapeLock
+                    'Move shape
+                    If Not MyShape Is Nothing Then
+                        ' On landing, the preview shape becomes the current shape and a new
+                        ' preview is made.
+                        If CantMoveDown() Then
+                            ConvertShapeToBlocks()
+                            EliminateRows()
+                            MyShape = DisplayShape
+                            DisplayShape = New Shape
+                            PaintDisplay()
+                        Else
+                            MyShape.MoveDown()
+                        End If
+                    End If
+
+                    ' Only true at the start of a game, when both the current and the preview
+                    ' shape still have to be created.
+                    If MyShape Is Nothing Then
+                        MyShape = New Shape
                         DisplayShape = New Shape
                         PaintDisplay()
-                    Else
-                        MyShape.MoveDown()
                     End If
-                End If
-
-                ' Only true at the start of a game, when both the current and the preview shape
-                ' still have to be created.
-                If MyShape Is Nothing Then
-                    MyShape = New Shape
-                    DisplayShape = New Shape
-                    PaintDisplay()
-                End If
+                End SyncLock
 
                 'Paint Screen
                 PaintTheGame()
@@ -511,7 +522,7 @@ Public Class TetrisForm
 
                 ' A clone is handed to the PictureBox so it keeps its own image while
                 ' offScreenBitmap is cleared and redrawn.
-                pbMain.Image = DirectCast(offScreenBitmap.Clone, Image)
+                ShowFrame(pbMain, DirectCast(offScreenBitmap.Clone, Image))
             End If
         End SyncLock
 
@@ -528,9 +539,26 @@ Public Class TetrisForm
                     DisplayShape.DrawBlocksOnDisplayBitmap(DisplayScreenGraphics)
                 End If
 
-                pbDisplay.Image = DirectCast(DisplayScreenBitmap.Clone, Image)
+                ShowFrame(pbDisplay, DirectCast(DisplayScreenBitmap.Clone, Image))
             End If
         End SyncLock
+
+    End Sub
+
+    'Shows a painted frame in a picture box on the form's thread and frees the frame it replaces.
+    Private Sub ShowFrame(ByVal Box As PictureBox, ByVal Frame As Image)
+
+        ' The game thread only posts the frame, so it never waits for this thread while it holds
+        ' a lock.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of PictureBox, Image)(AddressOf ShowFrame), Box, Frame)
+        Else
+            Dim OldFrame As Image = Box.Image
+            Box.Image = Frame
+            If Not OldFrame Is Nothing Then
+                OldFrame.Dispose()
+            End If
+        End If
 
     End Sub
 

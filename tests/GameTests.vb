@@ -28,6 +28,27 @@ Public Class GameTests
                     Dim Piece As Shape = CType(Field(Game, "MyShape"), Shape)
                     Dim StartRow As Integer = Piece.Block4.Y
                     Assert.True(WaitFor(Function() Piece.Block4.Y > StartRow, 3000))
+                    ' The game thread's frames reach the board and the preview on the window's thread.
+                    Dim Frames As Image() = {Game.pbMain.Image, Game.pbDisplay.Image}
+                    Dim Failure As Exception = Nothing
+                    Control.CheckForIllegalCrossThreadCalls = True
+                    Try
+                        Dim Painter As New Threading.Thread(
+                            Sub()
+                                Try
+                                    Run(Game, "PaintDisplay")
+                                    Run(Game, "PaintTheGame", New Object() {Nothing})
+                                Catch ex As Exception
+                                    Failure = ex
+                                End Try
+                            End Sub)
+                        Painter.Start()
+                        Painter.Join()
+                        Assert.Null(Failure)
+                        Assert.True(WaitFor(Function() Game.pbMain.Image IsNot Frames(0) AndAlso Game.pbDisplay.Image IsNot Frames(1), 3000))
+                    Finally
+                        Control.CheckForIllegalCrossThreadCalls = False
+                    End Try
                     Game.Close()
                     Assert.True(WaitFor(Function() Not CType(Field(Game, "GameThread"), Threading.Thread).IsAlive, 3000))
                 End Using

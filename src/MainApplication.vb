@@ -115,7 +115,7 @@ Public Class GameSound
         CurrentVolume = Volume
         ' DirectSound volume runs in hundredths of a decibel from -10000 (silent) to 0 (full), so
         ' 0..1 maps linearly onto it: 1.0 gives 0, 0.5 gives -5000, 0.0 gives -10000.
-        Sound.Volume = (Volume * 10000) + CInt(-10000)
+        Sound.Volume = (Volume * 10000) - 10000
     End Sub
 End Class
 

@@ -573,7 +573,7 @@ Public Class TetrisForm
         FindAndAnimateEliminatedRows()
 
         'Setup Variables
-        Dim count As Object = 0
+        Dim count As Integer = 0
         Dim FullExists As Boolean
         ' Rows are scanned from top to bottom. When a row is cleared, the rows above shift into
         ' it, and those rows were already found not full, so no full row is skipped and none needs
@@ -619,7 +619,7 @@ Public Class TetrisForm
         Next
 
         'Update the score
-        UpdateLinesLevelAndScore(CInt(count))
+        UpdateLinesLevelAndScore(count)
 
     End Sub
 

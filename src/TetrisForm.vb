@@ -170,12 +170,12 @@ Public Class TetrisForm
 
         'Player Input
         If e.KeyCode = Keys.I Then
-            Dim PlayerInputFrom As New PlayerInput
+            Dim PlayerInputForm As New PlayerInput
             If Paused Then
-                PlayerInputFrom.ShowDialog()
+                PlayerInputForm.ShowDialog()
             Else
                 PauseTheGame(Not Paused)
-                PlayerInputFrom.ShowDialog()
+                PlayerInputForm.ShowDialog()
                 PauseTheGame(Not Paused)
             End If
         End If
@@ -275,12 +275,12 @@ Public Class TetrisForm
     'Catches Menustrip Event for Player Input
     Private Sub PlayerInToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayerInToolStripMenuItem.Click
 
-        Dim PlayerInputFrom As New PlayerInput
+        Dim PlayerInputForm As New PlayerInput
         If Paused Then
-            PlayerInputFrom.ShowDialog()
+            PlayerInputForm.ShowDialog()
         Else
             PauseTheGame(Not Paused)
-            PlayerInputFrom.ShowDialog()
+            PlayerInputForm.ShowDialog()
             PauseTheGame(Not Paused)
         End If
 
@@ -455,8 +455,8 @@ Public Class TetrisForm
                 NewHighScoreForm.ShowDialog()
 
                 'Show the highscores
-                Dim HighScoresFormTest As New HighScores
-                HighScoresFormTest.ShowDialog()
+                Dim HighScoresForm As New HighScores
+                HighScoresForm.ShowDialog()
 
                 TetrisHighScores.StopSound()
 
@@ -469,8 +469,8 @@ Public Class TetrisForm
                 NewHighScoreForm.ShowDialog()
 
                 'Show the highscores
-                Dim HighScoresFormTest As New HighScores
-                HighScoresFormTest.ShowDialog()
+                Dim HighScoresForm As New HighScores
+                HighScoresForm.ShowDialog()
 
                 TetrisHighScores.StopSound()
             End If
